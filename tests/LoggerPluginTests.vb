@@ -4,7 +4,7 @@ Imports SFDL.LoggerPlugin
 Imports SFDL.PluginInterface
 Imports Xunit
 
-' Windows Forms: alle Tests nacheinander auf einem Thread
+' Windows Forms: alle Tests nacheinander, nie parallel
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class LoggerPluginTests
