@@ -36,6 +36,7 @@ Public Class frm_log
             Dim _frm_loader As New Loader.frm_main
 
             _logger = _frm_loader.GetLoggerInstance
+            _frm_loader.Dispose()
 
             ' Subscribe before the first read so a change that arrives during GetLog still
             ' triggers a refresh.
@@ -89,6 +90,7 @@ Public Class frm_log
             rtb_log.ScrollToCaret()
 
         Catch ex As Exception
+            Debug.WriteLine("Fehler beim holen des Logs!")
 
         Finally
 
