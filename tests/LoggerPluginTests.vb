@@ -49,7 +49,7 @@ Public Class LoggerPluginTests
 
 #End Region
 
-#Region "Jobs"
+#Region "Tests"
 
     <Fact>
     Public Sub HostFindsAndDescribesThePlugin()
